@@ -79,6 +79,85 @@ Public Class Form1
         End If
     End Sub
 
+    ''' <summary>
+    ''' Keeps the larger last row in use of the two chosen sheets in RecCount and shows it in lblMax.
+    ''' </summary>
+    Public Sub FindTotal()
+        Dim wbA As Excel.Workbook
+        Dim wbB As Excel.Workbook
+        Dim lngRows1 As Long
+        Dim lngRows2 As Long
+        Dim objExcel As Object
+        objExcel = CreateObject("excel.application")
+
+        wbA = objExcel.Workbooks.Open(strDB1)
+        wbB = objExcel.Workbooks.Open(strDB2)
+        lngRows1 = wbA.Worksheets(strSelSheet1).Cells.SpecialCells(Excel.XlCellType.xlCellTypeLastCell).Row
+        lngRows2 = wbB.Worksheets(strSelSheet2).Cells.SpecialCells(Excel.XlCellType.xlCellTypeLastCell).Row
+        RecCount = Math.Max(lngRows1, lngRows2)
+        lblMax.Text = "Rows in use: " & RecCount
+
+        wbA.Close()
+        wbB.Close()
+        objExcel.quit()
+    End Sub
+
+    ''' <summary>
+    ''' Compares the chosen sheets cell by cell, rows 1 to the smaller of RecCount and strMaxNum, and
+    ''' lists each cell that differs in a new workbook, wb1, which is left open.
+    ''' </summary>
+    Public Sub CompareSheets()
+        Dim wbA As Excel.Workbook
+        Dim wbB As Excel.Workbook
+        Dim ws1 As Excel.Worksheet
+        Dim ws2 As Excel.Worksheet
+        Dim wsOut As Excel.Worksheet
+        Dim lngLastRow As Long
+        Dim lngLastCol As Long
+        Dim lngOutRow As Long
+        Dim lngRow As Long
+        Dim lngCol As Long
+        Dim objExcel As Object
+        objExcel = CreateObject("excel.application")
+
+        wbA = objExcel.Workbooks.Open(strDB1)
+        wbB = objExcel.Workbooks.Open(strDB2)
+        ws1 = wbA.Worksheets(strSelSheet1)
+        ws2 = wbB.Worksheets(strSelSheet2)
+        wb1 = objExcel.Workbooks.Add()
+        wsOut = wb1.Worksheets(1)
+
+        lngLastRow = Math.Min(RecCount, strMaxNum)
+        lngLastCol = Math.Max(ws1.Cells.SpecialCells(Excel.XlCellType.xlCellTypeLastCell).Column, _
+            ws2.Cells.SpecialCells(Excel.XlCellType.xlCellTypeLastCell).Column)
+        blnAllMatch = True
+        lngOutRow = 1
+        For lngRow = 1 To lngLastRow
+            For lngCol = 1 To lngLastCol
+                ' Equals, not =, so that an empty cell matches only an empty cell and text never
+                ' matches a number.
+                If Not Equals(ws1.Cells(lngRow, lngCol).Value, ws2.Cells(lngRow, lngCol).Value) Then
+                    blnAllMatch = False
+                    wsOut.Cells(lngOutRow, 1).Value = lngRow
+                    wsOut.Cells(lngOutRow, 2).Value = lngCol
+                    wsOut.Cells(lngOutRow, 3).Value = ws1.Cells(lngRow, lngCol).Value
+                    wsOut.Cells(lngOutRow, 4).Value = ws2.Cells(lngRow, lngCol).Value
+                    lngOutRow = lngOutRow + 1
+                End If
+            Next lngCol
+        Next lngRow
+        If blnAllMatch Then
+            wsOut.Cells(lngOutRow, 1).Value = "ALL CELLS MATCH"
+            lngOutRow = lngOutRow + 1
+        End If
+        wsOut.Cells(lngOutRow, 1).Value = "COMPARE COMPLETE"
+
+        wbA.Close(False)
+        wbB.Close(False)
+        objExcel.Visible = True
+        blnAppOpen = True
+    End Sub
+
     Private Function GetUNC(ByVal stPath As String) As String
 
     End Function

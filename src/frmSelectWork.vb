@@ -53,6 +53,6 @@ Public Class frmSelectWork
             Form1.blnGetDB2 = False
 
         End If
-        Me.Dispose()
+        Me.Close()
     End Sub
 End Class
