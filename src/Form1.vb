@@ -117,6 +117,8 @@ Public Class Form1
         Dim lngOutRow As Long
         Dim lngRow As Long
         Dim lngCol As Long
+        Dim varVal1 As Object
+        Dim varVal2 As Object
         Dim objExcel As Object
         objExcel = CreateObject("excel.application")
 
@@ -136,12 +138,14 @@ Public Class Form1
             For lngCol = 1 To lngLastCol
                 ' Equals, not =, so that an empty cell matches only an empty cell and text never
                 ' matches a number.
-                If Not Equals(ws1.Cells(lngRow, lngCol).Value, ws2.Cells(lngRow, lngCol).Value) Then
+                varVal1 = ws1.Cells(lngRow, lngCol).Value
+                varVal2 = ws2.Cells(lngRow, lngCol).Value
+                If Not Equals(varVal1, varVal2) Then
                     blnAllMatch = False
                     wsOut.Cells(lngOutRow, 1).Value = lngRow
                     wsOut.Cells(lngOutRow, 2).Value = lngCol
-                    wsOut.Cells(lngOutRow, 3).Value = ws1.Cells(lngRow, lngCol).Value
-                    wsOut.Cells(lngOutRow, 4).Value = ws2.Cells(lngRow, lngCol).Value
+                    wsOut.Cells(lngOutRow, 3).Value = varVal1
+                    wsOut.Cells(lngOutRow, 4).Value = varVal2
                     lngOutRow = lngOutRow + 1
                 End If
             Next lngCol
