@@ -44,6 +44,7 @@ Public Class Form1
             blnGetDB1 = True
             Dim frmSelSheet As New frmSelectWork()
             frmSelSheet.ShowDialog(Me)
+            frmSelSheet.Dispose()
             ' This runs after the modal picker returns, so strSelSheet1 already holds the chosen
             ' sheet.
             lblDB1.Text = strDB1 & " | " & strSelSheet1
@@ -71,6 +72,7 @@ Public Class Form1
             blnGetDB2 = True
             Dim frmSelSheet As New frmSelectWork()
             frmSelSheet.ShowDialog(Me)
+            frmSelSheet.Dispose()
             lblDB2.Text = strDB2 & " | " & strSelSheet2
         End If
         If blnDB1Selected And blnDB2Selected Then
