@@ -27,12 +27,12 @@ Public Class Form1
     Public stMsg As String
 
     Private Sub cmdGetDB1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGetDB1.Click
-        Dim conn As New OpenFileDialog
-        conn.Filter = "Excel Workbooks|*.xls;*.xlsx"
-        conn.Title = "Excel Workbook"
-        conn.ShowDialog(Me)
-        If Len(conn.FileName) > 0 Then
-            strDB1 = conn.FileName
+        Dim dlgOpen As New OpenFileDialog
+        dlgOpen.Filter = "Excel Workbooks|*.xls;*.xlsx"
+        dlgOpen.Title = "Excel Workbook"
+        dlgOpen.ShowDialog(Me)
+        If Len(dlgOpen.FileName) > 0 Then
+            strDB1 = dlgOpen.FileName
             ' Paths are compared as plain strings. Picking the same file for both sides is
             ' rejected before the sheet picker opens.
             If strDB1 = strDB2 Then
@@ -59,12 +59,12 @@ Public Class Form1
     End Sub
 
     Private Sub cmdGetDB2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGetDB2.Click
-        Dim conn As New OpenFileDialog
-        conn.Filter = "Excel Workbooks|*.xls;*.xlsx"
-        conn.Title = "Excel Workbook"
-        conn.ShowDialog(Me)
-        If Len(conn.FileName) > 0 Then
-            strDB2 = conn.FileName
+        Dim dlgOpen As New OpenFileDialog
+        dlgOpen.Filter = "Excel Workbooks|*.xls;*.xlsx"
+        dlgOpen.Title = "Excel Workbook"
+        dlgOpen.ShowDialog(Me)
+        If Len(dlgOpen.FileName) > 0 Then
+            strDB2 = dlgOpen.FileName
             If strDB2 = strDB1 Then
                 MsgBox("WORKSHEETS BEING COMPARED MUST BE IN SEPARATE WORKBOOKS", MsgBoxStyle.Exclamation)
                 Exit Sub
