@@ -9,8 +9,7 @@ Public Class frmSelectWork
         cmdContinue.Enabled = False
         Dim MyWorkSheet As Excel.Worksheet
         Dim wb As Excel.Workbook
-        Dim StrSheetname As String
-        Dim objExcel As New Object
+        Dim objExcel As Object
         ' A separate Excel instance is started only to list the sheet names. It is closed and quit
         ' at the end of Load.
         objExcel = CreateObject("excel.application")
@@ -23,8 +22,7 @@ Public Class frmSelectWork
 
         End If
         For Each MyWorkSheet In wb.Worksheets
-            StrSheetname = MyWorkSheet.Name
-            lstWorkSheets.Items.Add(StrSheetname)
+            lstWorkSheets.Items.Add(MyWorkSheet.Name)
         Next MyWorkSheet
 
         wb.Close()
